@@ -130,7 +130,7 @@ Partial Friend Class Form1
 		Label2.Text = "Button: " & Str(eventArgs.index)
 		' Shape1 holds labels 1 to 12, so only those indexes have a label to recolor. State 1
 		' lights the key, and state 0 restores the default color.
-		If eventArgs.index < 30 Then
+		If eventArgs.index <= 12 Then
             If eventArgs.state = 1 Then
                 Shape1(eventArgs.index).BackColor = System.Drawing.Color.Lime
             ElseIf eventArgs.state = 0 Then

@@ -78,5 +78,74 @@ namespace DradaLio
 		[return: System.Runtime.InteropServices.MarshalAs(UnmanagedType.Struct)]
 		public virtual extern object Restart();
 
+		public virtual extern void _VtblGap7_482();
+
+		public virtual extern event __btnpanel_ButtonChangeEventHandler ButtonChange;
+
+		public virtual extern event __btnpanel_UnplugEventHandler Unplug;
+
+	}
+
+
+	/// <summary>
+	/// The coclass interface: a control object is used as _btnpanel, and its events are reached
+	/// through __btnpanel_Event.
+	/// </summary>
+	[System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.Guid("91e4d4df-b3a9-420b-9bd8-10263f495091"), System.Runtime.InteropServices.CoClass(typeof(btnpanelClass))]
+	public interface btnpanel : _btnpanel, __btnpanel_Event
+	{
+	}
+
+
+	/// <summary>
+	/// The managed event interface over __btnpanel. Its provider advises one sink per handler on
+	/// the control object's connection point.
+	/// </summary>
+	[System.Runtime.InteropServices.ComEventInterface(typeof(__btnpanel), typeof(__btnpanel_EventProvider)), System.Runtime.InteropServices.ComVisible(false)]
+	public interface __btnpanel_Event
+	{
+		event __btnpanel_ButtonChangeEventHandler ButtonChange;
+
+		event __btnpanel_UnplugEventHandler Unplug;
+	}
+
+
+	internal sealed partial class __btnpanel_EventProvider
+	{
+		event __btnpanel_ButtonChangeEventHandler __btnpanel_Event.ButtonChange
+		{
+			add { add_ButtonChange(value); }
+			remove { remove_ButtonChange(value); }
+		}
+
+		event __btnpanel_UnplugEventHandler __btnpanel_Event.Unplug
+		{
+			add { add_Unplug(value); }
+			remove { remove_Unplug(value); }
+		}
+
+		/// <summary>
+		/// Unadvises every sink still held and lets go of the connection point.
+		/// </summary>
+		~__btnpanel_EventProvider()
+		{
+			System.Threading.Monitor.Enter(this);
+			try
+			{
+				if (m_ConnectionPoint != null)
+				{
+					foreach (__btnpanel_SinkHelper sink in m_aEventSinkHelpers)
+					{
+						m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			}
+			finally
+			{
+				System.Threading.Monitor.Exit(this);
+			}
+		}
 	}
 }
