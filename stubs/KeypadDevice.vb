@@ -3,8 +3,9 @@
 ' DradaLio event provider advises its sinks on, and it holds the unit's state. The unit at start
 ' comes from the settings XKEYS_DEVICE (device code, default 5; 0 means no unit plugged in) and
 ' XKEYS_PID (product ID, default 1029). Lines on standard input drive it: "down N" / "up N" (key N
-' pressed / released), "switch 0" / "switch 1" (program switch), "unplug" and "plug". What the unit
-' would show it prints as one line on standard output.
+' pressed / released), "switch 0" / "switch 1" (program switch), "unplug" and "plug" / "plug N" (a
+' unit, of device code N if given, plugged in). What the unit would show it prints as one line on
+' standard output.
 Namespace AxPIXkeys
 Public Class KeypadDevice
 	Implements DradaLio._btnpanel, UCOMIConnectionPointContainer, UCOMIConnectionPoint
@@ -17,7 +18,7 @@ Public Class KeypadDevice
 	Private ReadOnly sinks As New Dictionary(Of Integer, DradaLio.__btnpanel)
 	Private lastCookie As Integer
 	Private plugged As Boolean
-	Public ReadOnly DeviceName As Short
+	Public DeviceName As Short
 	Public ReadOnly ProductID As Integer
 	Public Opened As Boolean
 	Public Event ProgSwitchChange(ByVal state As Short)
@@ -74,6 +75,7 @@ Public Class KeypadDevice
 					unit.Unplugged()
 				Case "plug"
 					unit.plugged = True
+					If number <> 0 Then unit.DeviceName = number
 			End Select
 		Next
 	End Sub

@@ -112,6 +112,10 @@ namespace Project1
 			Assert.Equal("Connected: X-keys Stick, PID: 1029", form.LblConnected.Text);
 			Assert.False(form.CmdRestart.Enabled);
 			Assert.Equal("Up", form.LblProgSw.Text);
+			form = Open("0");
+			KeypadDevice.Input("plug 7");
+			form.CmdRestart.PerformClick();
+			Assert.Equal("Connected: X-keys Stick, PID: 1029", form.LblConnected.Text);
 		}
 
 		[Fact]
