@@ -83,12 +83,12 @@ Partial Friend Class Form1
 			LblConnected.Text = "Connected: " & DevName(xkeys1.DeviceName) & ", PID: " & Str(xkeys1.ProductID)
 			CmdRestart.Enabled = False
 			length = xkeys1.ReadSize
-			' Example: a byte of 0x13 And 0x10 gives 0x10, which shows "Up"; a byte of 0x03 gives
-			' 0, which shows "Down".
+			' Example: a byte of 0x13 And 0x10 gives 0x10, which shows "Left"; a byte of 0x03 gives
+			' 0, which shows "Right".
 			If (xkeys1.ByteVal(length) And &H10s) = 0 Then
-				LblProgSw.Text = "Down"
+				LblProgSw.Text = "Right"
 			Else
-				LblProgSw.Text = "Up"
+				LblProgSw.Text = "Left"
 			End If
 			LblUnitID.Text = xkeys1.ByteVal(length - 1)
 		End If

@@ -84,7 +84,7 @@ Public Class Form1Tests
 		form.CmdRestart.PerformClick()
 		Assert.Equal("Connected: X-keys Switch Interface, PID:  1029", form.LblConnected.Text)
 		Assert.False(form.CmdRestart.Enabled)
-		Assert.Equal("Up", form.LblProgSw.Text)
+		Assert.Equal("Left", form.LblProgSw.Text)
 		form = Open("0")
 		Type("plug 5")
 		form.CmdRestart.PerformClick()
