@@ -23,10 +23,6 @@ namespace DradaLio{
             {
                 m_UnplugDelegate();
             }
-            else
-            {
-                return;
-            }
         }
         
         /// <summary>
@@ -37,10 +33,6 @@ namespace DradaLio{
             if (m_ButtonChangeDelegate != null)
             {
                 m_ButtonChangeDelegate(index, state);
-            }
-            else
-            {
-                return;
             }
         }
         
@@ -64,13 +56,10 @@ namespace DradaLio{
         /// sink list is created each time.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.UCOMIConnectionPoint tmp = null;
-            System.Guid tmp1 = new System.Guid(new byte[16] {209, 162, 24, 159, 214, 131, 40, 76, 185, 224, 72, 71, 
-                    83, 114, 167, 132});
+            System.Guid sourceInterfaceId = typeof(DradaLio.__btnpanel).GUID;
             // The connection point is looked up by this source interface ID. The container comes
             // from the constructor.
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmp1, out tmp);
-            m_ConnectionPoint = tmp;
+            m_ConnectionPointContainer.FindConnectionPoint(ref sourceInterfaceId, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
@@ -83,18 +72,16 @@ namespace DradaLio{
             {
                 // A null connection point means no subscriptions exist yet, or all of them have
                 // been removed.
-                if ((m_ConnectionPoint == null))
+                if (m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
-                DradaLio.__btnpanel_SinkHelper tmp = new DradaLio.__btnpanel_SinkHelper();
-                int tmp1 = 0;
+                DradaLio.__btnpanel_SinkHelper sink = new DradaLio.__btnpanel_SinkHelper();
                 // Advise must succeed before the sink is stored. If it throws, the list stays
                 // unchanged and the lock is still released.
-                m_ConnectionPoint.Advise(tmp, out tmp1);
-                tmp.m_dwCookie = tmp1;
-                tmp.m_UnplugDelegate = handler;
-                m_aEventSinkHelpers.Add(tmp);
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
+                sink.m_UnplugDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
             finally
             {
@@ -109,23 +96,22 @@ namespace DradaLio{
             {
                 // The count is read once, before any removal. That is safe because the loop exits
                 // as soon as it removes an entry.
-                int tmp = m_aEventSinkHelpers.Count;
-                for (int tmp1 = 0; (tmp1 < tmp); tmp1 = (tmp1 + 1))
+                int count = m_aEventSinkHelpers.Count;
+                for (int i = 0; i < count; i++)
                 {
-                    DradaLio.__btnpanel_SinkHelper tmp2 = ((DradaLio.__btnpanel_SinkHelper)(m_aEventSinkHelpers[tmp1]));
+                    DradaLio.__btnpanel_SinkHelper sink = (DradaLio.__btnpanel_SinkHelper)m_aEventSinkHelpers[i];
                     // Only the first sink holding an equal delegate is removed. Subscribing the
                     // same handler twice needs two removals.
-                    if (((tmp2.m_UnplugDelegate != null) 
-                                && tmp2.m_UnplugDelegate.Equals(handler)))
+                    if (sink.m_UnplugDelegate != null && sink.m_UnplugDelegate.Equals(handler))
                     {
                         // Removing the entry before breaking out means the shifted indices are
                         // never visited.
-                        m_aEventSinkHelpers.RemoveAt(tmp1);
-                        m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(i);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                         // A count above one means other sinks remain after this removal. With
                         // exactly one, this was the last sink, so both fields are cleared and the
                         // next add calls Init again.
-                        if ((1 < tmp))
+                        if (1 < count)
                         {
                             break;
                         }
@@ -149,17 +135,15 @@ namespace DradaLio{
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((m_ConnectionPoint == null))
+                if (m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
-                DradaLio.__btnpanel_SinkHelper tmp = new DradaLio.__btnpanel_SinkHelper();
-                int tmp1 = 0;
-                // Same order as add_Unplug: register first, then record the cookie and delegate.
-                m_ConnectionPoint.Advise(tmp, out tmp1);
-                tmp.m_dwCookie = tmp1;
-                tmp.m_ButtonChangeDelegate = handler;
-                m_aEventSinkHelpers.Add(tmp);
+                DradaLio.__btnpanel_SinkHelper sink = new DradaLio.__btnpanel_SinkHelper();
+                // Same order as add_Unplug: register first, which records the cookie, then the delegate.
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
+                sink.m_ButtonChangeDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
             finally
             {
@@ -173,16 +157,15 @@ namespace DradaLio{
             try
             {
                 // Same single-pass, first-match removal rule as remove_Unplug.
-                int tmp = m_aEventSinkHelpers.Count;
-                for (int tmp1 = 0; (tmp1 < tmp); tmp1 = (tmp1 + 1))
+                int count = m_aEventSinkHelpers.Count;
+                for (int i = 0; i < count; i++)
                 {
-                    DradaLio.__btnpanel_SinkHelper tmp2 = ((DradaLio.__btnpanel_SinkHelper)(m_aEventSinkHelpers[tmp1]));
-                    if (((tmp2.m_ButtonChangeDelegate != null) 
-                                && tmp2.m_ButtonChangeDelegate.Equals(handler)))
+                    DradaLio.__btnpanel_SinkHelper sink = (DradaLio.__btnpanel_SinkHelper)m_aEventSinkHelpers[i];
+                    if (sink.m_ButtonChangeDelegate != null && sink.m_ButtonChangeDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(tmp1);
-                        m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                        if ((1 < tmp))
+                        m_aEventSinkHelpers.RemoveAt(i);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+                        if (1 < count)
                         {
                             break;
                         }
@@ -205,7 +188,7 @@ namespace DradaLio{
         /// The object must implement the connection point container interface, or this cast throws.
         /// </summary>
         public __btnpanel_EventProvider(object container) {
-            m_ConnectionPointContainer = ((System.Runtime.InteropServices.UCOMIConnectionPointContainer)(container));
+            m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer)container;
         }
         
         public void Dispose()
