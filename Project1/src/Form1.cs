@@ -1029,7 +1029,7 @@ namespace Project1
 				// DeviceName is used as an index into DevName, which has 15 slots with only 1 to
 				// 10 filled. Slots 0 and 11 to 14 hold null, which concatenates as empty text. A
 				// value of 15 or more throws IndexOutOfRangeException.
-				LblConnected.Text = "Connected: " + DevName[(int)xkeys1.DeviceName] + ", PID: " + xkeys1.ProductID;
+				LblConnected.Text = "Connected: " + DevName[xkeys1.DeviceName] + ", PID: " + xkeys1.ProductID;
 				// Disabling Restart here stops a second restart while connected. Unplug enables it
 				// again.
 				CmdRestart.Enabled = false;
@@ -1101,7 +1101,7 @@ namespace Project1
 			if (xkeys1.Opened) {
 				// This uses the same DevName lookup as the restart path, with the same limits on
 				// DeviceName.
-				LblConnected.Text = "Connected: " + DevName[(int)xkeys1.DeviceName] + ", PID: " + xkeys1.ProductID;
+				LblConnected.Text = "Connected: " + DevName[xkeys1.DeviceName] + ", PID: " + xkeys1.ProductID;
 				// While a device is open, Restart is disabled. Only xkeys1_Unplug turns it back
 				// on.
 				CmdRestart.Enabled = false;
