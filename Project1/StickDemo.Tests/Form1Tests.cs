@@ -1,6 +1,7 @@
-// One test a job of the X-keys Stick Demo, through its Form1 as the program joins it (Form1,
-// Axxkeys, the DradaLio event provider and the keypad device stand-in), driven by the lines the
-// device takes on standard input. What the unit shows is read from standard output.
+// Tests of the X-keys Stick Demo, one for each thing it does, run through its Form1 as the
+// program joins it (Form1, Axxkeys, the DradaLio event provider and the keypad device
+// stand-in), driven by the lines the device takes on standard input. What the unit shows is
+// read from standard output.
 namespace Project1
 {
 	using System;
